@@ -3,20 +3,6 @@ Namespace ASP
     Partial Public Class admin_passwordresetportal_users_edit_aspx
         Inherits Global.admin_passwordresetportal_users_edit
 
-        Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
-
-        Protected WithEvents RequiredFieldValidator4 As Global.System.Web.UI.WebControls.RequiredFieldValidator
-
-        Protected WithEvents RequiredFieldValidator5 As Global.System.Web.UI.WebControls.RequiredFieldValidator
-
-        Protected WithEvents RequiredFieldValidator6 As Global.System.Web.UI.WebControls.RequiredFieldValidator
-
-        Protected WithEvents ValidationSummary1 As Global.System.Web.UI.WebControls.ValidationSummary
-
-        Protected WithEvents QueryEventLogsButton2 As Global.System.Web.UI.WebControls.LinkButton
-
-        Protected WithEvents HiddenGoogleSecretKey As Global.System.Web.UI.WebControls.TextBox
-
         <Global.System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control222() As Global.System.Web.UI.LiteralControl
             Dim __ctrl As Global.System.Web.UI.LiteralControl = New Global.System.Web.UI.LiteralControl(vbCrLf & "        ")
@@ -277,15 +263,13 @@ Namespace ASP
 
         <Global.System.Diagnostics.DebuggerNonUserCode()>
         Protected Overrides Sub FrameworkInitialize()
-            ' The base setup runs before the tree is built. The tree is built before the page's
-            ' request-validation mode is set.
+            ' The base setup runs before the tree is built.
             MyBase.FrameworkInitialize()
             Me.SetStringResourcePointer(admin_passwordresetportal_users_edit_aspx.__stringResource, 0)
             Me.__BuildControlTree(Me)
             Me.AddWrappedFileDependencies(admin_passwordresetportal_users_edit_aspx.__fileDependencies)
-            ' Request validation is off for this page. Controls inherit this unless they set their
-            ' own mode, so the framework does not reject posted markup in this page's fields.
-            Me.ValidateRequestMode = Global.System.Web.UI.ValidateRequestMode.Disabled
+            ' Request validation is off for this page through web.config (pages validateRequest),
+            ' so the framework does not reject posted markup in this page's fields.
         End Sub
 
         <Global.System.Diagnostics.DebuggerNonUserCode()>

@@ -13,51 +13,6 @@ Namespace ASP
 Partial Public Class admin_passwordresetportal_users_edit_aspx
     Inherits Global.admin_passwordresetportal_users_edit
 
-    '''<summary>
-    '''loadingImage1 control.
-    '''</summary>
-    Protected WithEvents loadingImage1 As Global.System.Web.UI.WebControls.Image
-
-    '''<summary>
-    '''EventLogLabel control.
-    '''</summary>
-    Protected WithEvents EventLogLabel As Global.System.Web.UI.WebControls.Label
-
-    '''<summary>
-    '''SaveButton control.
-    '''</summary>
-    Protected WithEvents SaveButton As Global.System.Web.UI.WebControls.LinkButton
-
-    '''<summary>
-    '''CancelButton control.
-    '''</summary>
-    Protected WithEvents CancelButton As Global.System.Web.UI.WebControls.LinkButton
-
-    '''<summary>
-    '''RegularExpressionValidator3 control.
-    '''</summary>
-    Protected WithEvents RegularExpressionValidator3 As Global.System.Web.UI.WebControls.RegularExpressionValidator
-
-    '''<summary>
-    '''RegularExpressionValidator4 control.
-    '''</summary>
-    Protected WithEvents RegularExpressionValidator4 As Global.System.Web.UI.WebControls.RegularExpressionValidator
-
-    '''<summary>
-    '''RegularExpressionValidator5 control.
-    '''</summary>
-    Protected WithEvents RegularExpressionValidator5 As Global.System.Web.UI.WebControls.RegularExpressionValidator
-
-    '''<summary>
-    '''RegularExpressionValidator6 control.
-    '''</summary>
-    Protected WithEvents RegularExpressionValidator6 As Global.System.Web.UI.WebControls.RegularExpressionValidator
-
-    '''<summary>
-    '''RequiredFieldValidator3 control.
-    '''</summary>
-    Protected WithEvents RequiredFieldValidator3 As Global.System.Web.UI.WebControls.RequiredFieldValidator
-
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlloadingImage1() As Global.System.Web.UI.WebControls.Image
         Dim ctrl As Global.System.Web.UI.WebControls.Image = New Global.System.Web.UI.WebControls.Image()

@@ -11,16 +11,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()>
 Partial Public Class admin_passwordresetportal_users_edit_aspx
     Inherits Global.admin_passwordresetportal_users_edit
-
-    '''<summary>
-    '''litHead control.
-    '''</summary>
-    Protected WithEvents litHead As Global.System.Web.UI.WebControls.Literal
-
-    '''<summary>
-    '''Head1 control.
-    '''</summary>
-    Protected WithEvents Head1 As Global.System.Web.UI.HtmlControls.HtmlHead
+    Implements Global.System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object

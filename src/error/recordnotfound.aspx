@@ -1,0 +1,5 @@
+<!DOCTYPE html>
+<html>
+<head><title>Error</title></head>
+<body><p>The requested record could not be found.</p></body>
+</html>
