@@ -1,7 +1,7 @@
 # Shared set-up of the build-and-test and start commands (sourced by test.sh and start.sh).
 # RUN holds what the run makes: the domain controller, the web host's files and logs.
 ROOT=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
-RUN=${RUN:-/tmp/portal-run}
+export RUN=${RUN:-/tmp/portal-run}
 export MONO_IOMAP=all
 
 install_missing() {

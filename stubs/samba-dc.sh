@@ -41,7 +41,7 @@ SAM="$RUN/private/sam.ldb"
 
 # CA and server certificate for localhost / 127.0.0.1.
 T="$RUN/tls"
-openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=CORP Test CA $(date +%s)" \
+openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=CORP Test CA" \
   -keyout "$T/ca.key" -out "$T/ca.pem" 2>/dev/null
 openssl req -newkey rsa:2048 -nodes -subj "/CN=localhost" -keyout "$T/key.pem" -out "$T/server.csr" 2>/dev/null
 printf 'subjectAltName=DNS:localhost,DNS:%s,IP:127.0.0.1\nextendedKeyUsage=serverAuth\n' "$(hostname)" >"$T/ext.cnf"
@@ -55,10 +55,12 @@ sed -i -e '/server services =/d' -e '/log file =/d' -e "/^\[global\]/a\\
 \ttls cafile = $T/ca.pem\\
 \tpid directory = $RUN\\
 \tlog file = $RUN/log.samba\\
+\told password allowed period = 0\\
 \tserver services = rpc, ldap, cldap, kdc, drepl, kcc, winbindd" "$CONF"
-# Mono's store gets the system's CAs plus this CA (cert-sync drops what the list no longer holds).
-cat /etc/ssl/certs/ca-certificates.crt "$T/ca.pem" >"$T/mono-bundle.pem"
-cert-sync --quiet "$T/mono-bundle.pem" >/dev/null
+# Mono's machine store trusts this CA (earlier runs' CAs are taken out first).
+grep -la "CORP Test CA" /usr/share/.mono/certs/Trust/* 2>/dev/null | xargs -r rm -f
+rm -f /usr/share/.mono/new-certs/Trust/"$(openssl x509 -subject_hash -noout -in "$T/ca.pem")".*
+cert-sync --quiet "$T/ca.pem" >/dev/null
 
 # Policy: 3 bad passwords within a minute lock an account until an administrator unlocks it (duration 0);
 # complexity stays on; no minimum password age.
@@ -93,13 +95,14 @@ done
 # Start and wait for LDAPS.
 samba -D -s "$CONF"
 export LDAPTLS_CACERT="$T/ca.pem"
-for _ in $(seq 100); do
+for i in $(seq 150); do
   ldapsearch -x -H ldaps://127.0.0.1:636 -s base -b "" defaultNamingContext >/dev/null 2>&1 && break
+  [ "$i" = 150 ] && { echo "LDAPS did not answer; see $RUN/log.samba" >&2; exit 1; }
   sleep 0.2
 done
 
 # Lock asmith out the way it happens: wrong passwords until the threshold.
 for _ in 1 2 3; do
-  ldapwhoami -x -H ldaps://127.0.0.1:636 -D "CORP\\asmith" -w 'Wrong!Passw0rd9' >/dev/null 2>&1 || true
+  ldapsearch -x -H ldaps://127.0.0.1:636 -D "CORP\\asmith" -w 'Wrong!Passw0rd9' -s base -b "" >/dev/null 2>&1 || true
 done
-echo "Samba AD DC up: ldaps://127.0.0.1:636 (pid $(cat "$RUN/samba.pid")), SIDs in $RUN/sids.txt"
+echo "Samba AD DC up: ldaps://localhost:636 (pid $(cat "$RUN/samba.pid")), SIDs in $RUN/sids.txt"

@@ -99,6 +99,24 @@ Public Class Browser
         Return Regex.Matches(Html, "alert\(""((?:[^""\\]|\\.)*)""\)").Cast(Of Match)().Select(Function(m) Regex.Unescape(m.Groups(1).Value)).ToList()
     End Function
 
+    ' The text of the QR code that the barcode with that id renders as SVG (one unit per module), or Nothing.
+    Public Function QRText(ByVal id As String) As String
+        Dim svg As String = Regex.Match(Html, "<div id=""" & id & """[^>]*>\s*(<svg.*?</svg>)", RegexOptions.Singleline).Groups(1).Value
+        If svg = "" Then Return Nothing
+        Dim size As Integer = CInt(Regex.Match(svg, "viewBox=""0 0 (\d+) ").Groups(1).Value), scale As Integer = 4
+        Dim pixels As Byte() = Enumerable.Repeat(CByte(255), size * size * scale * scale).ToArray()
+        For Each m As Match In Regex.Matches(svg, "M(\d+) (\d+)h1v1h-1z")
+            For dy As Integer = 0 To scale - 1
+                For dx As Integer = 0 To scale - 1
+                    pixels((CInt(m.Groups(2).Value) * scale + dy) * size * scale + CInt(m.Groups(1).Value) * scale + dx) = 0
+                Next
+            Next
+        Next
+        Dim source As New ZXing.RGBLuminanceSource(pixels, size * scale, size * scale, ZXing.RGBLuminanceSource.BitmapFormat.Gray8)
+        Dim result = New ZXing.QrCode.QRCodeReader().decode(New ZXing.BinaryBitmap(New ZXing.Common.HybridBinarizer(source)))
+        Return If(result Is Nothing, "", result.Text)
+    End Function
+
     Public Shared Function Attr(ByVal tag As String, ByVal name As String) As String
         Dim m As Match = Regex.Match(tag, "\s" & name & "(?:\s*=\s*(?:""([^""]*)""|'([^']*)'|([^\s>]+)))?(?=[\s/>])", RegexOptions.IgnoreCase)
         If Not m.Success Then Return Nothing

@@ -10,7 +10,8 @@ Namespace PasswordResetPortal
             If lastCheck = "" Then
                 session("LastEventLogCheck") = ""
             Else
-                session("LastEventLogCheck") = DateTime.Parse(lastCheck, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.RoundtripKind).ToLocalTime()
+                ' Kept as local-time text: the page compares it with "" and converts it to a date.
+                session("LastEventLogCheck") = DateTime.Parse(lastCheck, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.RoundtripKind).ToLocalTime().ToString("yyyy-MM-dd HH:mm:ss.fffffff")
             End If
             session("EventLogMonitor") = CInt(dr("EventLogMonitor"))
             session("CultureInfo") = dr("CultureInfo").ToString()

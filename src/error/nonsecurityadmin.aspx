@@ -1,3 +1,4 @@
+<%@ Page Language="C#" %>
 <!DOCTYPE html>
 <html>
 <head><title>Error</title></head>

@@ -57,7 +57,7 @@ Namespace Telerik.Web.UI
             _alerts.Add("window.alert(" & JsString(text) & ");")
         End Sub
 
-        Friend Shared Function JsString(text As String) As String
+        Private Shared Function JsString(text As String) As String
             Return """" & If(text, "").Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("</", "<\/") & """"
         End Function
 

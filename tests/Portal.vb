@@ -2,7 +2,7 @@ Imports System.Data
 Imports Mono.Data.Sqlite
 
 ' The portal's database and the stand-in domain controller, read and changed by the tests around their requests.
-Public Module Data
+Public Module Portal
     Public ReadOnly RepoRoot As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
     Public ReadOnly DatabasePath As String = IO.Path.Combine(RepoRoot, "src", "App_Data", "portal.db")
 
@@ -41,7 +41,7 @@ Public Module Data
 
     ' Whether the domain accepts a simple bind as CORP\user with that password.
     Public Function CanBind(ByVal user As String, ByVal password As String) As Boolean
-        Return Ldap("ldapwhoami", "-D ""CORP\" & user & """ -w """ & password & """") IsNot Nothing
+        Return Ldap("ldapsearch", "-D ""CORP\" & user & """ -w """ & password & """ -s base -b """" dn") IsNot Nothing
     End Function
 
     ' One attribute of a domain account, read as the domain's administrator ("" when absent).
@@ -50,4 +50,22 @@ Public Module Data
         Dim m = Text.RegularExpressions.Regex.Match(output, "^" & attr & ": (.*)$", Text.RegularExpressions.RegexOptions.Multiline Or Text.RegularExpressions.RegexOptions.IgnoreCase)
         Return If(m.Success, m.Groups(1).Value.Trim(), "")
     End Function
+End Module
+
+' Each site test starts from the sample data: the database and the controllers' logs as the start command loads them.
+Public MustInherit Class SiteTest
+    Protected Sub New()
+        Using p As Process = Process.Start(New ProcessStartInfo("bash", "-c ""source host/env.sh && load_data""") With {.WorkingDirectory = RepoRoot, .UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+End Class
+
+Public Module Directory
+    ' Locks a domain account out the way a user does: wrong passwords past the domain's lockout threshold.
+    Public Sub LockOut(ByVal user As String)
+        For i As Integer = 1 To 6
+            CanBind(user, "Wrong!Passw0rd" & i)
+        Next
+    End Sub
 End Module
