@@ -7,7 +7,7 @@ export MONO_IOMAP=all
 install_missing() {
     local need=""
     for p in mono-complete mono-fastcgi-server4 nginx-light sqlite3 samba samba-ad-dc samba-dsdb-modules \
-             samba-vfs-modules samba-ad-provision ldap-utils; do
+             samba-vfs-modules samba-ad-provision ldap-utils chromium chromium-driver; do
         dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
     done
     if [ -n "$need" ]; then

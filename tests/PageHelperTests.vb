@@ -78,7 +78,7 @@ Public Class PageHelperTests
     <Fact>
     Public Sub GetInt64ReadsOneAttributeOrMinusOne()
         Dim page As New PageProbe()
-        Using entry As New DirectoryEntry("LDAP://localhost:636/CN=John Doe,CN=Users,DC=corp,DC=test", "CORP\pradmin", "Priv!Passw0rd1", AuthenticationTypes.Encryption)
+        Using entry As New DirectoryEntry("LDAP://localhost:636/CN=Carol Fixed,CN=Users,DC=corp,DC=test", "CORP\pradmin", "Priv!Passw0rd1", AuthenticationTypes.Encryption)
             Assert.True(page.GetInt64(entry, "pwdLastSet") > 0)
             Assert.Equal(-1L, page.GetInt64(entry, "comment"))
         End Using
