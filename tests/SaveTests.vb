@@ -14,14 +14,15 @@ Public Class SaveTests
     <Fact>
     Public Sub SaveResetsThePasswordAuditsItAndStoresTheSettings()
         Dim b As Browser = Browser.EditUser("corp\jdoe")
-        b.Post("SaveButton", "", Changes("Password", "Reset!Passw0rd7", "ConfirmPassword", "Reset!Passw0rd7", "ResetReasons", "1", "DuoUsername", "jdoe-duo"))
+        b.Post("SaveButton", "", Changes("Password", "Reset!Passw0rd7", "ConfirmPassword", "Reset!Passw0rd7", "ResetReasons", "1", "DuoUsername", "<jdoe-duo>"))
         Assert.Equal("/admin/passwordresetportal/users/default.aspx", b.Url.AbsolutePath)
         Assert.True(CanBind("jdoe", "Reset!Passw0rd7"))
         Dim audit = Query("SELECT UserID, Activity, Description FROM Audit WHERE ForUserID = 'corp\jdoe'")
         Assert.Equal(1, audit.Rows.Count)
         Assert.Equal("Password Reset Successful - Manually by Admin", audit.Rows(0)("Activity"))
         Assert.Equal("Sam Admin (corp\secadmin) successfully reset the password for John Doe's (corp\jdoe) Active Directory account. Reason = Forgotten password.", audit.Rows(0)("Description"))
-        Assert.Equal("jdoe-duo", Scalar("SELECT DuoUserName FROM PortalUsers WHERE UserID = 'corp\jdoe'"))
+        ' Request validation is off for the page, so markup in a field is taken as text.
+        Assert.Equal("<jdoe-duo>", Scalar("SELECT DuoUserName FROM PortalUsers WHERE UserID = 'corp\jdoe'"))
     End Sub
 
     <Fact>
@@ -43,6 +44,9 @@ Public Class SaveTests
         b.Post("SaveButton", "", Changes("Password", "First!Passw0rd8", "ConfirmPassword", "First!Passw0rd8", "ResetReasons", "3", "ChangePasswordFirstLoginCheckbox", "on"))
         Assert.Equal("/admin/passwordresetportal/users/default.aspx", b.Url.AbsolutePath)
         Assert.Equal("0", DirectoryValue("jdoe", "pwdLastSet"))
+        ' A reset without the option sets pwdLastSet again, for the tests that read it.
+        Browser.EditUser("corp\jdoe").Post("SaveButton", "", Changes("Password", "Again!Passw0rd9", "ConfirmPassword", "Again!Passw0rd9", "ResetReasons", "3"))
+        Assert.NotEqual("0", DirectoryValue("jdoe", "pwdLastSet"))
     End Sub
 
     ' Each check raises its alert, leaves the page open and changes nothing.
