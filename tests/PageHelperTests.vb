@@ -62,8 +62,8 @@ Public Class PageHelperTests
             Dim result As String = page.PasswordChanger(con, "CN=Bob Never,CN=Users,DC=corp,DC=test", "abc", True)
             Assert.DoesNotContain("Success", result)
             Assert.Matches("Update pwd result: (ConstraintViolation|UnwillingToPerform)", result)
-            ' The server's message follows, with its Win32 text where the code is hex.
-            Assert.Matches("0000052D|check_password_restrictions|password", result)
+            ' The server's message follows, with the Win32 text of its hex code and the exception's message.
+            Assert.Matches("\(0000052D: [^)]*check_password_restrictions[^)]*\) \[Constraint Violation\]", result)
         End Using
     End Sub
 
