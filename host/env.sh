@@ -33,11 +33,11 @@ load_data() {
 web_start() {
     mkdir -p "$RUN/web"
     sed -e "s|__ROOT__|$ROOT/src|g" -e "s|__RUN__|$RUN/web|g" "$ROOT/host/nginx.conf" > "$RUN/web/nginx.conf"
-    (cd "$ROOT/src" && setsid fastcgi-mono-server4 /applications=/:"$ROOT/src" /socket=tcp:127.0.0.1:9000 \
+    (cd "$ROOT/src" || exit 1; fastcgi-mono-server4 /applications=/:"$ROOT/src" /socket=tcp:127.0.0.1:9000 \
         > "$RUN/web/fastcgi.log" 2>&1 & echo $! > "$RUN/web/fastcgi.pid")
     nginx -c "$RUN/web/nginx.conf"
     for i in $(seq 1 60); do
-        curl -s -o /dev/null "http://127.0.0.1:8089/error/recordnotfound.aspx" && return 0
+        curl -sf -o /dev/null "http://127.0.0.1:8089/error/recordnotfound.aspx" && return 0
         sleep 1
     done
     echo "web host did not answer" >&2; return 1
@@ -53,7 +53,6 @@ up() {
 
 down() {
     [ -f "$RUN/web/nginx.pid" ] && kill "$(cat "$RUN/web/nginx.pid")" 2>/dev/null
-    [ -f "$RUN/web/fastcgi.pid" ] && kill -- -"$(cat "$RUN/web/fastcgi.pid")" 2>/dev/null
-    pkill -f fastcgi-mono-server4 2>/dev/null
+    [ -f "$RUN/web/fastcgi.pid" ] && kill "$(cat "$RUN/web/fastcgi.pid")" 2>/dev/null
     bash "$ROOT/stubs/samba-dc.sh" stop "$RUN/dc"
 }
