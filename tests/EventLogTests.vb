@@ -59,7 +59,7 @@ Public Class EventLogTests
         b.Post("RadGrid2", "Sort$Activity")
         Dim activities = Text.RegularExpressions.Regex.Matches(b.Html, ">(Account Lockout Event|Failed Logon Attempt[^<]*)<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value).ToList()
         Assert.Equal(activities.OrderBy(Function(a) a).ToList(), activities)
-        b.Post("RadGrid2", "Filter$Activity", New Dictionary(Of String, String) From {{"RadGrid2$Filter$Activity", "lockout"}})
+        b.Post("RadGrid2", "Filter$Activity", Changes("RadGrid2$Filter$Activity", "lockout"))
         Assert.Contains("Page 1 of 1, 4 items", b.Html)
         Assert.DoesNotContain("Kerberos", b.Html.Substring(b.Html.IndexOf("<tbody")))
     End Sub

@@ -17,10 +17,10 @@ Public Class FormTests
     <Fact>
     Public Sub OtherEnablesAnEmptyReasonAndAnyOtherReasonDisablesIt()
         Dim b As Browser = Browser.EditUser("corp\jdoe")
-        b.Post("ResetReasons", "", New Dictionary(Of String, String) From {{"ResetReasons", "0"}})
+        b.Post("ResetReasons", "", Changes("ResetReasons", "0"))
         Assert.DoesNotContain("disabled", b.Tag("OtherReason"))
         Assert.Equal("", b.Value("OtherReason"))
-        b.Post("ResetReasons", "", New Dictionary(Of String, String) From {{"ResetReasons", "1"}})
+        b.Post("ResetReasons", "", Changes("ResetReasons", "1"))
         Assert.Contains("disabled", b.Tag("OtherReason"))
         Assert.Equal("-- Specify other reason --", b.Value("OtherReason"))
     End Sub
@@ -28,10 +28,10 @@ Public Class FormTests
     <Fact>
     Public Sub TheOtpTypeEnablesItsFields()
         Dim b As Browser = Browser.EditUser("corp\jdoe")
-        b.Post("OTPType", "", New Dictionary(Of String, String) From {{"OTPType", "1"}})
+        b.Post("OTPType", "", Changes("OTPType", "1"))
         Assert.Contains("disabled", b.Tag("TOTPTimeStep"))
         Assert.DoesNotContain("disabled", b.Tag("HOTPUserCounter"))
-        b.Post("OTPType", "", New Dictionary(Of String, String) From {{"OTPType", "2"}, {"TOTPTimeStep", "60"}})
+        b.Post("OTPType", "", Changes("OTPType", "2", "TOTPTimeStep", "60"))
         Assert.DoesNotContain("disabled", b.Tag("TOTPTimeStep"))
         Assert.Contains("disabled", b.Tag("HOTPOTPDigits"))
         Assert.Equal("30", b.Value("TOTPTimeStep"))

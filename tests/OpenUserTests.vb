@@ -63,8 +63,7 @@ Public Class OpenUserTests
         Dim b As New Browser()
         b.Open("/admin/passwordresetportal/users/default.aspx")
         Execute("DELETE FROM PortalUsers WHERE UserID = 'corp\cfixed'")
-        Dim m = Text.RegularExpressions.Regex.Match(b.Html, "__doPostBack\(&#39;([^&]+)&#39;,&#39;([^&]*)&#39;\)"">corp\\cfixed<")
-        b.Post(m.Groups(1).Value, m.Groups(2).Value)
+        b.ClickUser("corp\cfixed")
         Assert.Equal("/error/recordnotfound.aspx", b.Url.AbsolutePath)
     End Sub
 

@@ -20,6 +20,15 @@ Public Module Portal
         End Using
     End Function
 
+    ' Form fields to change in a postback, given as name, value, name, value...
+    Public Function Changes(ParamArray pairs As String()) As Dictionary(Of String, String)
+        Dim d As New Dictionary(Of String, String)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            d(pairs(i)) = pairs(i + 1)
+        Next
+        Return d
+    End Function
+
     Public Sub Execute(ByVal sql As String, ParamArray args As Object())
         Query(sql, args).Dispose()
     End Sub

@@ -3,14 +3,6 @@
 Public Class SaveTests
     Inherits SiteTest
 
-    Private Shared Function Changes(ParamArray pairs As String()) As Dictionary(Of String, String)
-        Dim d As New Dictionary(Of String, String)
-        For i As Integer = 0 To pairs.Length - 1 Step 2
-            d(pairs(i)) = pairs(i + 1)
-        Next
-        Return d
-    End Function
-
     <Fact>
     Public Sub SaveResetsThePasswordAuditsItAndStoresTheSettings()
         Dim b As Browser = Browser.EditUser("corp\jdoe")

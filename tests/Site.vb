@@ -17,11 +17,16 @@ Public Class Browser
     Public Shared Function EditUser(ByVal userID As String) As Browser
         Dim b As New Browser()
         b.Open("/admin/passwordresetportal/users/default.aspx")
-        Dim m As Match = Regex.Match(b.Html, "__doPostBack\(&#39;([^&]+)&#39;,&#39;([^&]*)&#39;\)"">" & Regex.Escape(userID) & "<", RegexOptions.IgnoreCase)
-        Assert.True(m.Success, "user " & userID & " is not listed")
-        b.Post(m.Groups(1).Value, m.Groups(2).Value)
+        b.ClickUser(userID)
         Return b
     End Function
+
+    ' Clicks the user's link on the users list that this browser shows.
+    Public Sub ClickUser(ByVal userID As String)
+        Dim m As Match = Regex.Match(Html, "__doPostBack\(&#39;([^&]+)&#39;,&#39;([^&]*)&#39;\)"">" & Regex.Escape(userID) & "<", RegexOptions.IgnoreCase)
+        Assert.True(m.Success, "user " & userID & " is not listed")
+        Post(m.Groups(1).Value, m.Groups(2).Value)
+    End Sub
 
     ' The form's fields as the browser would post them.
     Public Function Fields() As Dictionary(Of String, String)
