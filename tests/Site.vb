@@ -118,7 +118,9 @@ Public Class Browser
             Next
         Next
         Dim source As New ZXing.RGBLuminanceSource(pixels, size * scale, size * scale, ZXing.RGBLuminanceSource.BitmapFormat.Gray8)
-        Dim result = New ZXing.QrCode.QRCodeReader().decode(New ZXing.BinaryBitmap(New ZXing.Common.HybridBinarizer(source)))
+        ' The svg is the code alone on its quiet zone: a pure barcode (ZXing's finder-pattern search misses some codes).
+        Dim pure As New Dictionary(Of ZXing.DecodeHintType, Object) From {{ZXing.DecodeHintType.PURE_BARCODE, True}}
+        Dim result = New ZXing.QrCode.QRCodeReader().decode(New ZXing.BinaryBitmap(New ZXing.Common.HybridBinarizer(source)), pure)
         Return If(result Is Nothing, "", result.Text)
     End Function
 
