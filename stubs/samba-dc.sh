@@ -58,7 +58,7 @@ sed -i -e '/server services =/d' -e '/log file =/d' -e "/^\[global\]/a\\
 \told password allowed period = 0\\
 \tserver services = rpc, ldap, cldap, kdc, drepl, kcc, winbindd" "$CONF"
 # Mono's machine store trusts this CA (earlier runs' CAs are taken out first).
-grep -la "CORP Test CA" /usr/share/.mono/certs/Trust/* 2>/dev/null | xargs -r rm -f
+grep -la "CORP Test CA" /usr/share/.mono/certs/Trust/* 2>/dev/null | xargs -r rm -f || :
 rm -f /usr/share/.mono/new-certs/Trust/"$(openssl x509 -subject_hash -noout -in "$T/ca.pem")".*
 cert-sync --quiet "$T/ca.pem" >/dev/null
 
