@@ -1213,8 +1213,8 @@ Public Class admin_passwordresetportal_users_edit
     ''' <summary>
     ''' Binds over LDAPS to the preferred domain controller, locates the user by sAMAccountName, and
     ''' then optionally sets the password, clears the lockout and forces a change at next logon.
-    ''' Returns False on any exception or a failed password set. The caller skips saving portal
-    ''' settings in that case.
+    ''' Returns False on any exception, a user the search does not find, or a failed password set.
+    ''' The caller skips saving portal settings in that case.
     ''' </summary>
     Public Function ResetUserPassword(ByVal ResetPassword As Boolean) As Boolean
         Dim ChangeResult As String = ""
@@ -1267,12 +1267,13 @@ Public Class admin_passwordresetportal_users_edit
                 'of the Search Result.  This allows us to start at the DirectoryEntry and  
                 'from there query the Password Last Set property  
                 If SearchResult Is Nothing Then
+                    SuccIfCreated = False
                     RadAjaxManager1.Alert("Could not find user in Active Ditrctory - please investigate.")
                 Else
                     Dim UserEntry As DirectoryEntry = SearchResult.GetDirectoryEntry
-                    ' The entry returned by the search is switched to Secure authentication before
-                    ' the lockoutTime and pwdLastSet writes are committed through it.
-                    UserEntry.AuthenticationType = AuthenticationTypes.Secure
+                    ' The entry returned by the search is switched to Secure authentication, still
+                    ' over SSL, before the lockoutTime and pwdLastSet writes are committed through it.
+                    UserEntry.AuthenticationType = AuthenticationTypes.Secure Or AuthenticationTypes.Encryption
 
                     If ResetPassword = True Then
                         Dim adPath = strDC & ":636"
@@ -1303,10 +1304,9 @@ Public Class admin_passwordresetportal_users_edit
 
 
                     ' The directory accepts only 0 as a written lockoutTime, and writing 0 clears
-                    ' the lockout. This write, and the pwdLastSet write below, are committed
-                    ' before ChangeResult is checked, so they are applied even when the password
-                    ' change above did not succeed.
-                    If UnlockAccountCheckbox.Checked Then
+                    ' the lockout. This write, and the pwdLastSet write below, are committed only
+                    ' when the password change above succeeded (or none was asked for).
+                    If UnlockAccountCheckbox.Checked AndAlso ChangeResult.ToString.ToLower.Contains("success") Then
                         UserEntry.Properties("LockOutTime").Value = 0
                         UserEntry.CommitChanges()
                     End If
@@ -1315,7 +1315,7 @@ Public Class admin_passwordresetportal_users_edit
                     ' past date cannot be written here. This code runs only when ResetUserPassword
                     ' is called, which means a reset or an unlock was requested. With the checkbox
                     ' alone, SaveButton_Click never gets here.
-                    If ChangePasswordFirstLoginCheckbox.Checked Then
+                    If ChangePasswordFirstLoginCheckbox.Checked AndAlso ChangeResult.ToString.ToLower.Contains("success") Then
                         UserEntry.InvokeSet("pwdLastSet", New Object() {0})
                         UserEntry.CommitChanges()
                     End If

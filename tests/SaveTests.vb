@@ -80,6 +80,15 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub AnUnlockForAUserMissingFromTheDirectorySavesNothing()
+        Dim b As Browser = Browser.EditUser("corp\ghost")
+        b.Post("SaveButton", "", Changes("UnlockAccountCheckbox", "on", "ResetReasons", "1", "DuoUsername", "changed"))
+        Assert.Equal("/admin/passwordresetportal/users/edit.aspx", b.Url.AbsolutePath)
+        Assert.Contains("Could not find user in Active Ditrctory - please investigate.", b.Alerts())
+        Assert.Equal("", Scalar("SELECT DuoUserName FROM PortalUsers WHERE UserID = 'corp\ghost'"))
+    End Sub
+
+    <Fact>
     Public Sub CancelGoesBackToTheListWithoutSaving()
         Dim b As Browser = Browser.EditUser("corp\jdoe")
         b.Post("CancelButton", "", Changes("DuoUsername", "changed"))

@@ -56,10 +56,10 @@ Namespace System.DirectoryServices
             Return New DirectoryEntry("LDAP://" & host & ":" & port & "/" & childDn, user, password, AuthenticationType)
         End Function
 
-        ' Binds on first use, as ADSI does.
+        ' Binds on first use, as ADSI does; SSL only with the Encryption flag, whatever the port.
         Friend Function Connection() As Nv.LdapConnection
             If conn Is Nothing Then
-                conn = LdapClient.Open(host, port, port = 636 OrElse (AuthenticationType And AuthenticationTypes.Encryption) <> 0, user, password)
+                conn = LdapClient.Open(host, port, (AuthenticationType And AuthenticationTypes.Encryption) <> 0, user, password)
                 If String.IsNullOrEmpty(dn) Then dn = LdapClient.RootDse(conn, "defaultNamingContext")
             End If
             Return conn
