@@ -611,13 +611,13 @@ Public Class admin_passwordresetportal_users_edit
                     Dim QRCode As String = ""
 
                     ' The QR format depends on the OTP type. "0" gives a totp URI with a period,
-                    ' "1" gives an hotp URI (still carrying period), and "2" gives a totp URI
+                    ' "1" gives an hotp URI with the counter, and "2" gives a totp URI
                     ' without a period. Any other value leaves QRCode empty.
                     Select Case OTPType.SelectedValue
                         Case "0"
                             QRCode = String.Format("otpauth://totp/{0}?secret={1}&period={2}", name, Session("OTPSecretKey").ToString(), dr("TOTPTimeStep").ToString())
                         Case "1"
-                            QRCode = String.Format("otpauth://hotp/{0}?secret={1}&period={2}", name, Session("OTPSecretKey").ToString(), dr("TOTPTimeStep").ToString())
+                            QRCode = String.Format("otpauth://hotp/{0}?secret={1}&counter={2}", name, Session("OTPSecretKey").ToString(), dr("HOTPUserCounter").ToString())
                         Case "2"
                             QRCode = String.Format("otpauth://totp/{0}?secret={1}", name, Session("OTPSecretKey").ToString())
                     End Select
@@ -625,8 +625,8 @@ Public Class admin_passwordresetportal_users_edit
                     OTPBarcode.Text = QRCode
                     OTPBarcode.QRCodeSettings.ErrorCorrectionLevel = ErrorCorrectionLevel.M
                     OTPBarcode.QRCodeSettings.Mode = CodeMode.Byte
-                    ' QR version 6 with error correction level M is a fixed size. A long user ID
-                    ' or secret can produce a URI that does not fit in it.
+                    ' QR version 6 is the smallest size used. The barcode moves to a larger
+                    ' version when a long user ID or secret makes the URI too long for it.
                     OTPBarcode.QRCodeSettings.Version = 6
                     OTPBarcode.OutputType = BarcodeOutputType.SVG_VML
                     OTPBarcode.QRCodeSettings.DotSize = 5
@@ -1190,7 +1190,7 @@ Public Class admin_passwordresetportal_users_edit
                 ' The period comes from the current TOTPTimeStep text, not from the stored value.
                 QRCode = String.Format("otpauth://totp/{0}?secret={1}&period={2}", name, OTPSecretKey.Text, TOTPTimeStep.Text)
             Case "1"
-                QRCode = String.Format("otpauth://hotp/{0}?secret={1}&period={2}", name, OTPSecretKey.Text, TOTPTimeStep.Text)
+                QRCode = String.Format("otpauth://hotp/{0}?secret={1}&counter={2}", name, OTPSecretKey.Text, HOTPUserCounter.Text)
             Case "2"
                 QRCode = String.Format("otpauth://totp/{0}?secret={1}", name, OTPSecretKey.Text)
         End Select

@@ -36,6 +36,28 @@ Public Class SecretTests
     End Sub
 
     <Fact>
+    Public Sub ACounterBasedOtpSecretsQrCodeCarriesTheCounter()
+        Dim b As Browser = Browser.EditUser("corp\bnever")
+        b.Post("GenerateOTPSecretButton", Nothing)
+        Dim address As String = "otpauth://hotp/Passwordstate-corp-bnever?secret=" & b.Value("OTPSecretKey") & "&counter=5"
+        Assert.Equal(address, b.QRText("OTPBarcode"))
+        b.Post("SaveButton", "")
+        b = Browser.EditUser("corp\bnever")
+        b.Post("ShowOTPSecretButton", Nothing)
+        Assert.Equal(address, b.QRText("OTPBarcode"))
+    End Sub
+
+    ' A 256-bit secret (52 Base32 characters) gives an address longer than QR version 6 holds.
+    <Fact>
+    Public Sub ALongOtpSecretStillGetsItsQrCode()
+        Dim secret As String = "JBSWY3DPEHPK3PXPJBSWY3DPEHPK3PXPJBSWY3DPEHPK3PXPJBSW"
+        Browser.EditUser("corp\jdoe").Post("SaveButton", "", Changes("OTPSecretKey", secret))
+        Dim b As Browser = Browser.EditUser("corp\jdoe")
+        b.Post("ShowOTPSecretButton", Nothing)
+        Assert.Equal("otpauth://totp/Passwordstate-corp-jdoe?secret=" & secret & "&period=30", b.QRText("OTPBarcode"))
+    End Sub
+
+    <Fact>
     Public Sub AGeneratedAuthenticatorKeyIsShownAndSavedAsItsBytes()
         Dim b As Browser = Browser.EditUser("corp\asmith")
         b.Post("GenerateGoogleKeyButton", Nothing)

@@ -138,7 +138,12 @@ Namespace Telerik.Web.UI
             Dim level As QRCodeGenerator.ECCLevel = CType([Enum].Parse(GetType(QRCodeGenerator.ECCLevel), _settings.ErrorCorrectionLevel.ToString()), QRCodeGenerator.ECCLevel)
             Dim data As QRCodeData
             Using generator As New QRCodeGenerator()
-                data = generator.CreateQrCode(Text, level, _settings.Mode = CodeMode.Byte, False, QRCodeGenerator.EciMode.Default, If(_settings.Version > 0, _settings.Version, -1))
+                Try
+                    data = generator.CreateQrCode(Text, level, _settings.Mode = CodeMode.Byte, False, QRCodeGenerator.EciMode.Default, If(_settings.Version > 0, _settings.Version, -1))
+                Catch ex As Exceptions.DataTooLongException When _settings.Version > 0
+                    ' As the control does by default, a text too long for Version takes the smallest version that holds it.
+                    data = generator.CreateQrCode(Text, level, _settings.Mode = CodeMode.Byte, False, QRCodeGenerator.EciMode.Default, -1)
+                End Try
             End Using
             ' QRCoder's matrix already holds the 4-module quiet zone on each side.
             Dim size As Integer = data.ModuleMatrix.Count
