@@ -1047,8 +1047,11 @@ Public Class admin_passwordresetportal_users_edit
                     ' TargetUserSid can be "" for events that carry no SID.
                     PasswordResetPortal.User.AccountLockoutEventForUser(TargetUserSid, eventId, TargetDomainName, timeGenerated)
 
+                    record.Dispose()
                     record = querySet.ReadEvent()
                 End While
+                querySet.Dispose()
+                RemoteDomainController.Dispose()
                 securityLogIn = Nothing
             Catch ex As Exception
                 Session("ErrorCode") = ex.Message.ToString

@@ -25,11 +25,16 @@ Namespace System.Diagnostics.Eventing.Reader
     End Class
 
     Public Class EventLogSession
+        Implements IDisposable
         Friend ReadOnly ComputerName As String
 
         ' The credentials are taken and not checked: the log is a file.
         Public Sub New(computerName As String, domain As String, user As String, password As Security.SecureString, logOnType As SessionAuthentication)
             Me.ComputerName = computerName
+        End Sub
+
+        ' No remote connection to close: the log is a file.
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
@@ -47,6 +52,7 @@ Namespace System.Diagnostics.Eventing.Reader
     End Class
 
     Public Class EventRecord
+        Implements IDisposable
         Friend Const EventNamespace As String = "http://schemas.microsoft.com/win/2004/08/events/event"
         Private ReadOnly element As XmlElement
 
@@ -77,12 +83,17 @@ Namespace System.Diagnostics.Eventing.Reader
             Return element.OuterXml
         End Function
 
+        ' Holds no handle: the event is an element of the file read.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
         Friend Shared Function ParseUtc(text As String) As DateTime
             Return DateTime.Parse(text, CultureInfo.InvariantCulture, DateTimeStyles.AssumeUniversal Or DateTimeStyles.AdjustToUniversal)
         End Function
     End Class
 
     Public Class EventLogReader
+        Implements IDisposable
         Private ReadOnly events As New Queue(Of EventRecord)
 
         ' Reads the controller's file and keeps the events that meet the query's conditions, oldest first:
@@ -122,6 +133,10 @@ Namespace System.Diagnostics.Eventing.Reader
             If events.Count = 0 Then Return Nothing
             Return events.Dequeue()
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            events.Clear()
+        End Sub
     End Class
 
 End Namespace
