@@ -5,7 +5,7 @@ source "$(dirname "$0")/host/env.sh"
 trap down EXIT
 up || exit 1
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe
-mono "$runner" "$ROOT/tests/bin/Debug/net48/Tests.dll" -noshadow -xml "$RUN/results.xml" "$@"
+mono "$runner" "$ROOT/tests/bin/Debug/net48/Tests.dll" -noshadow -noappdomain -xml "$RUN/results.xml" "$@"
 python3 - "$RUN/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 a = ET.parse(sys.argv[1]).getroot().find('assembly')

@@ -3,7 +3,7 @@ Imports Mono.Data.Sqlite
 
 ' The portal's database and the stand-in domain controller, read and changed by the tests around their requests.
 Public Module Portal
-    Public ReadOnly RepoRoot As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+    Public ReadOnly RepoRoot As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Portal).Assembly.Location), "..", "..", "..", ".."))
     Public ReadOnly DatabasePath As String = IO.Path.Combine(RepoRoot, "src", "App_Data", "portal.db")
 
     Public Function Query(ByVal sql As String, ParamArray args As Object()) As DataTable
