@@ -1,5 +1,5 @@
-' Jobs 8, 10 and 12 from the browser's side: the validators' client checks stop Save, "Query Event Logs Now" runs
-' the head script's startQuerying(), and the AJAX manager's client object refreshes the user.
+' Save, "Query Event Logs Now" and the refresh from the browser's side: the validators' client checks stop Save,
+' "Query Event Logs Now" runs the head script's startQuerying(), and the AJAX manager's client object refreshes the user.
 Public Class BrowserTests
     Inherits SiteTest
 

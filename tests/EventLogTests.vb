@@ -1,4 +1,4 @@
-' Jobs 10 and 11: "Query Event Logs Now" records the controllers' lockout events since the last check, and the audit
+' "Query Event Logs Now" records the controllers' lockout events since the last check, and the audit
 ' grid lists, pages, sorts and filters them.
 Public Class EventLogTests
     Inherits SiteTest

@@ -1,4 +1,4 @@
-' Jobs 3, 4 and 5: tabs, the reset reason and the OTP type, each a postback that changes the form.
+' Tabs, the reset reason and the OTP type, each a postback that changes the form.
 Public Class FormTests
     Inherits SiteTest
 

@@ -1,4 +1,4 @@
-' The rules of the portal's own modules that the secret jobs (6, 7) rest on.
+' The rules of the portal's own modules that the OTP secret and the authenticator key rest on.
 Public Class ModuleTests
     <Fact>
     Public Sub GenerateGivesBase32SecretsOfTheRequestedLength()

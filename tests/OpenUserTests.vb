@@ -1,4 +1,4 @@
-' Jobs 1, 2 and 12: the users list opens a user, the page shows the portal's and the directory's values, the refusals
+' The users list opens a user, the page shows the portal's and the directory's values, the refusals
 ' the page makes when it opens, and a refresh through the AJAX manager.
 Public Class OpenUserTests
     Inherits SiteTest

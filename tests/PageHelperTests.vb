@@ -2,7 +2,7 @@ Imports System.DirectoryServices
 Imports System.DirectoryServices.Protocols
 Imports System.Net
 
-' Job 13: the page's public helpers, called as ResetUserPassword and the page call them, against the domain controller.
+' The page's public helpers, called as ResetUserPassword and the page call them, against the domain controller.
 Public Class PageHelperTests
     Private Class PageProbe
         Inherits admin_passwordresetportal_users_edit

@@ -1,4 +1,4 @@
-' Jobs 8 and 9: Save resets the password, unlocks, forces a change at first logon, audits each with its reason and
+' Save resets the password, unlocks, forces a change at first logon, audits each with its reason and
 ' stores the verification settings; the checks that stop it; Cancel.
 Public Class SaveTests
     Inherits SiteTest

@@ -1,4 +1,4 @@
-' Jobs 6 and 7: the one-time-password secret and the authenticator key: generate (with a QR code that scans to the
+' The one-time-password secret and the authenticator key: generate (with a QR code that scans to the
 ' otpauth address), show/hide, clear, and what Save then stores.
 Public Class SecretTests
     Inherits SiteTest
