@@ -284,17 +284,9 @@ Public Class admin_passwordresetportal_users_edit
 
     Public Sub QueryUsersADDetails()
         Try
-            'This is only used when accounts need to be auto-unlocked, OR when the option 'Changed Password at First Login' is selected because we retained the LastLogon time 
-            'of the user prior to proessing, so we can then set it back again (effectively the account will be unlocked at the first sight of an open AD Connection)
-            'This was done because the value of LastLogon and pwdLastSet cannot be set using a 'backward' date ie. one from the past - instead them have to be set to 0
-            Dim vLastLogon As String = ""
-            Dim vAccountDisabled As Boolean = False
-            Dim vPasswordNeverExpires As Boolean = False
-            Dim vUserCannotChangePassword As Boolean = False
             Dim dateTimeFormats As DateTimeFormatInfo
             Dim domain, username As String
             Dim ShowFields As Boolean = False
-            Dim DisplayName As String = ""
 
             Dim sArray As String() = LCase(Session("ForUserID")).Split(New Char() {"\"c})
 
@@ -306,8 +298,6 @@ Public Class admin_passwordresetportal_users_edit
                 dateTimeFormats = New CultureInfo(Session("UserCultureInfo").ToString(), False).DateTimeFormat
             End If
 
-            Dim description As String = ""
-            Dim deResults As New DirectoryEntry
             Dim directoryPath As String = ""
 
             If Session("DomainControllerFQDN") = "" Then
@@ -323,12 +313,10 @@ Public Class admin_passwordresetportal_users_edit
                     If Not (foundUser Is Nothing) Then
                         ShowFields = True
 
-                        DisplayName = foundUser.DisplayName
                         Dim givenname As String = foundUser.GivenName
                         Dim userSurname As String = foundUser.Surname
 
                         username = LCase(Session("ADDomainNetBIOS") & "\" & foundUser.SamAccountName)
-                        Dim SID As String = foundUser.Sid.Value
 
                         UserID.Text = Server.HtmlEncode(username)
                         FirstName.Text = Server.HtmlEncode(givenname)
@@ -350,11 +338,9 @@ Public Class admin_passwordresetportal_users_edit
                         ' Account Disabled
                         '-----------------
                         If foundUser.Enabled = False Then
-                            vAccountDisabled = True
                             AccountDisabledLabel.Text = "Yes"
                             AccountDisabledLabel.ForeColor = System.Drawing.Color.Red
                         Else
-                            vAccountDisabled = False
                             AccountDisabledLabel.Text = "No"
                             AccountDisabledLabel.ForeColor = System.Drawing.Color.MediumSeaGreen
                         End If
@@ -368,11 +354,9 @@ Public Class admin_passwordresetportal_users_edit
                             ChangePasswordFirstLoginCheckbox.Enabled = False
                             ChangePasswordFirstLoginCheckbox.ToolTip = "You cannot use this option when the option Password Never Expires is set for the account"
 
-                            vPasswordNeverExpires = True
                             PasswordNeverExpiresLabel.Text = "Option is set (not recommended)"
                             PasswordNeverExpiresLabel.ForeColor = System.Drawing.Color.Red
                         Else
-                            vPasswordNeverExpires = False
                             PasswordNeverExpiresLabel.Text = "Option is not set"
                             PasswordNeverExpiresLabel.ForeColor = System.Drawing.Color.MediumSeaGreen
                         End If
@@ -388,11 +372,9 @@ Public Class admin_passwordresetportal_users_edit
                             ' set, this tooltip replaces the earlier one.
                             ChangePasswordFirstLoginCheckbox.ToolTip = "You cannot use this option when the option User Cannot Change Password is set for the account"
 
-                            vUserCannotChangePassword = True
                             CannotChangePasswordLabel.Text = "Option is set (not recommended)"
                             CannotChangePasswordLabel.ForeColor = System.Drawing.Color.Red
                         Else
-                            vUserCannotChangePassword = False
                             CannotChangePasswordLabel.Text = "Option is not set"
                             CannotChangePasswordLabel.ForeColor = System.Drawing.Color.MediumSeaGreen
                         End If
@@ -406,7 +388,7 @@ Public Class admin_passwordresetportal_users_edit
                             If lastLogonTime.ToString().ToLower() = "12:00:00 am" Or lastLogonTime.ToString().Contains("0001") Then
                                 LastLogon.Text = "Never Logged On"
                             Else
-                                LastLogon.Text = Convert.ToDateTime(lastLogonTime).ToLocalTime().ToString(dateTimeFormats)
+                                LastLogon.Text = lastLogonTime.ToLocalTime().ToString(dateTimeFormats)
                             End If
                         Else
                             LastLogon.Text = "Never Logged On"
@@ -419,7 +401,7 @@ Public Class admin_passwordresetportal_users_edit
                             If pwdLastSetTime.ToString().ToLower() = "12:00:00 am" Or pwdLastSetTime.ToString().Contains("0001") Then
                                 PwdLastSet.Text = "Password Never Set"
                             Else
-                                PwdLastSet.Text = Convert.ToDateTime(pwdLastSetTime).ToLocalTime().ToString(dateTimeFormats)
+                                PwdLastSet.Text = pwdLastSetTime.ToLocalTime().ToString(dateTimeFormats)
                             End If
                         Else
                             PwdLastSet.Text = "Password Never Set"
@@ -431,7 +413,7 @@ Public Class admin_passwordresetportal_users_edit
                             ' The lockout time is shown only when the account is currently locked
                             ' out.
                             Dim lockoutTime As DateTime = CType(foundUser.AccountLockoutTime, DateTime)
-                            AccountLockoutLabel.Text = " Locked at " & Convert.ToDateTime(lockoutTime).ToLocalTime().ToString(dateTimeFormats)
+                            AccountLockoutLabel.Text = " Locked at " & lockoutTime.ToLocalTime().ToString(dateTimeFormats)
                             AccountLockoutLabel.ForeColor = System.Drawing.Color.Red
                         Else
                             AccountLockoutLabel.Text = " (Account is not locked)"
@@ -451,12 +433,12 @@ Public Class admin_passwordresetportal_users_edit
             ' A bind failure caused by a wrong privileged password goes to a dedicated error page.
             ' All other errors are recorded in Session and the debug log, and the page still
             ' renders.
-            If ex.Message.ToString.ToLower.Contains("password is incorrect") Then
+            If ex.Message.ToLower.Contains("password is incorrect") Then
                 Response.Redirect("/error/ssdomainerror.aspx", True)
             Else
-                System.Web.HttpContext.Current.Session("ErrorCode") = ex.Message.ToString
+                System.Web.HttpContext.Current.Session("ErrorCode") = ex.Message
                 System.Web.HttpContext.Current.Session("stacktrace") = ex.StackTrace.ToString
-                Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message.ToString & ", StackTrace = " & ex.StackTrace.ToString, "Error")
+                Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message & ", StackTrace = " & ex.StackTrace.ToString, "Error")
             End If
         End Try
     End Sub
@@ -487,8 +469,6 @@ Public Class admin_passwordresetportal_users_edit
         If de.NativeGuid Is Nothing Then
             Return ""
         End If
-
-        Dim flags As Integer = CInt(de.Properties("userAccountControl").Value)
 
         Dim PasswordFlags As UserFlags = CType(de.Properties("userAccountControl").Value, UserFlags)
         Return PasswordFlags.ToString()
@@ -664,7 +644,6 @@ Public Class admin_passwordresetportal_users_edit
             ClearGoogleKeyButton.Enabled = False
             RadBarcode1.Visible = False
         Else
-            Dim otp As New TwoFactor.GoogleTOTP
             HiddenGoogleSecretKey.Text = TwoFactor.Transcoder.Base32Encode(CType(Session("GoogleTFSecretKey"), Byte()))
             Dim name As String = "Passwordstate-" & Session("ForUserID")
             name = name.Replace("\", "-")
@@ -710,12 +689,10 @@ Public Class admin_passwordresetportal_users_edit
         Dim ValidationPassed As Boolean = True
         Dim Updated As Boolean = False
         Dim ResetPassword As Boolean = False
-        Dim AllowedToReset As Boolean = True
 
         ' The secret's format is checked before any directory work, so a rejected save changes
         ' nothing in the directory or in the portal settings.
         If OTPSecretKey.Text <> "" And Passwordstate.Common.IsHex(OTPSecretKey.Text) = True Then
-            AllowedToReset = False
             RadAjaxManager1.Alert("The One-Time Password Secret Key appears to be specified in hexidecimal notation, whereas it must be specified as a Base32 string. Please check this on the 'Authentication Options' tab before proceeding.")
             Exit Sub
         End If
@@ -813,8 +790,8 @@ Public Class admin_passwordresetportal_users_edit
     ''' </summary>
     Public Shared Function IsNumeric(ByVal strVal As String) As Boolean
         Dim objNotNumberPattern As Regex = New Regex("[^0-9-]")
-        Dim objTwoDotPattern As Regex = New Regex("^-[0-9]+$|^[0-9]+$")
-        Return Not objNotNumberPattern.IsMatch(strVal) AndAlso objTwoDotPattern.IsMatch(strVal)
+        Dim objIntegerPattern As Regex = New Regex("^-[0-9]+$|^[0-9]+$")
+        Return Not objNotNumberPattern.IsMatch(strVal) AndAlso objIntegerPattern.IsMatch(strVal)
     End Function
 
     ''' <summary>
@@ -858,8 +835,6 @@ Public Class admin_passwordresetportal_users_edit
     End Sub
 
     Protected Sub Get_RadGrid2_Data()
-        Dim pmcolor As String = ""
-
         RadGrid2.DataSource = PasswordResetPortal.Audit.QueryEventLogAuditingForUser(Session("ForUserID"))
 
         Dim objDateTimeFormat As DateTimeFormatInfo
@@ -901,7 +876,7 @@ Public Class admin_passwordresetportal_users_edit
 
         ' The two-second Sleep blocks this request thread before the client script runs.
         Dim script As String = "QueryComplete();"
-        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", script.ToString, True)
+        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "myJavascript", script, True)
     End Sub
 
     ''' <summary>
@@ -917,7 +892,7 @@ Public Class admin_passwordresetportal_users_edit
         Dim Separator() As String = {vbLf, vbCrLf}
         ' The separators can be either LF or CRLF, and empty entries are dropped. For example,
         ' "dc1\r\ndc2\n" gives two names.
-        Dim DomainControllers As String() = DomainControllersString.ToString().Split(Separator, StringSplitOptions.RemoveEmptyEntries)
+        Dim DomainControllers As String() = DomainControllersString.Split(Separator, StringSplitOptions.RemoveEmptyEntries)
 
         'Now lets interate through each of the AD Domain Controllers, and the grab the password history
         Dim DomainController As String
@@ -943,9 +918,8 @@ Public Class admin_passwordresetportal_users_edit
         ' and the loop moves on to the next.
         For Each DomainController In DomainControllers
             Try
-                Dim securityLogIn As XmlDocument = New XmlDocument()
+                Dim eventXml As XmlDocument = New XmlDocument()
                 Dim querySet As EventLogReader = Nothing
-                Dim DN As String = ""
                 'This is all the stuff we need to audit other than the date/time
                 Dim TargetUserSid As String = ""
                 Dim TargetUserName As String = ""
@@ -977,9 +951,9 @@ Public Class admin_passwordresetportal_users_edit
                 Dim record As EventRecord = querySet.ReadEvent()
                 While (record IsNot Nothing)
                     ' Here we get the information and create instance from it.
-                    securityLogIn.LoadXml(record.ToXml)
+                    eventXml.LoadXml(record.ToXml)
 
-                    Dim nodeList As XmlNodeList = securityLogIn.GetElementsByTagName("Data")
+                    Dim nodeList As XmlNodeList = eventXml.GetElementsByTagName("Data")
                     ' Get all event attributes from the event
                     Dim timeGenerated As DateTime? = record.TimeCreated
                     Dim eventId As String
@@ -998,7 +972,7 @@ Public Class admin_passwordresetportal_users_edit
                     ' controller through the Catch.
                     For Each child As System.Xml.XmlNode In nodeList
                         ' Getting all audit data into variables
-                        If child.Attributes("Name").Value.ToString().ToLower() = "targetsid" Then
+                        If child.Attributes("Name").Value.ToLower() = "targetsid" Then
                             ' Changed on 30/10/2015 to now do this next line instead. This changed was because if I invoke a password reset when the password has
                             ' already been changed prior, then I can actually end up with a password not changed event (eventid 4723 I think) - and this event does not
                             ' contain a SID in the list of attribtutes
@@ -1009,7 +983,7 @@ Public Class admin_passwordresetportal_users_edit
                             End If
                         End If
 
-                        If child.Attributes("Name").Value.ToString().ToLower() = "targetusername" Then
+                        If child.Attributes("Name").Value.ToLower() = "targetusername" Then
                             If child.ChildNodes.Count = 0 Then
                                 TargetUserName = ""
                             Else
@@ -1017,7 +991,7 @@ Public Class admin_passwordresetportal_users_edit
                             End If
                         End If
 
-                        If child.Attributes("Name").Value.ToString().ToLower() = "targetdomainname" Then
+                        If child.Attributes("Name").Value.ToLower() = "targetdomainname" Then
                             If child.ChildNodes.Count = 0 Then
                                 TargetDomainName = ""
                             Else
@@ -1025,7 +999,7 @@ Public Class admin_passwordresetportal_users_edit
                             End If
                         End If
 
-                        If child.Attributes("Name").Value.ToString().ToLower() = "ipaddress" Then
+                        If child.Attributes("Name").Value.ToLower() = "ipaddress" Then
                             If child.ChildNodes.Count = 0 Then
                                 IPAddress = ""
                             Else
@@ -1052,14 +1026,14 @@ Public Class admin_passwordresetportal_users_edit
                 End While
                 querySet.Dispose()
                 RemoteDomainController.Dispose()
-                securityLogIn = Nothing
+                eventXml = Nothing
             Catch ex As Exception
-                Session("ErrorCode") = ex.Message.ToString
+                Session("ErrorCode") = ex.Message
                 Session("stacktrace") = ex.StackTrace.ToString
-                If ex.Message.ToString().ToLower().Contains("unauthorized") Then
+                If ex.Message.ToLower().Contains("unauthorized") Then
                     Passwordstate.Common.AddDebugInfoData("General Error", "It appears the Privileged Account Credentials associate with the Active Directory Domain does not have sufficient privileges to query the Security event log on the Domain Controller '" & DomainController & "'.", "Error")
                 Else
-                    Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message.ToString & ", StackTrace = " & ex.StackTrace.ToString, "Error")
+                    Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message & ", StackTrace = " & ex.StackTrace.ToString, "Error")
                 End If
             End Try
         Next
@@ -1130,10 +1104,10 @@ Public Class admin_passwordresetportal_users_edit
     End Sub
 
     Protected Sub GenerateGoogleKeyButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GenerateGoogleKeyButton.Click
-        Dim otptwo As New TwoFactor.GoogleTOTP
+        Dim otp As New TwoFactor.GoogleTOTP
         ' The secret is held in Session as bytes. The hidden textbox carries its Base32 form for
         ' the QR code and display.
-        Session("GoogleTFSecretKey") = otptwo.GenerateEncryptedGoogleTFSecretKey()
+        Session("GoogleTFSecretKey") = otp.GenerateEncryptedGoogleTFSecretKey()
         HiddenGoogleSecretKey.Text = TwoFactor.Transcoder.Base32Encode(CType(Session("GoogleTFSecretKey"), Byte()))
 
         Dim name As String = "Passwordstate-" & Session("ForUserID")
@@ -1221,18 +1195,15 @@ Public Class admin_passwordresetportal_users_edit
     ''' </summary>
     Public Function ResetUserPassword(ByVal ResetPassword As Boolean) As Boolean
         Dim ChangeResult As String = ""
-        Dim sPasswordLDAPName As String = ""
         Dim SamAcctName As String = ""
         Dim strDC As String = ""
-        Dim SuccIfCreated As Boolean = True
+        Dim Succeeded As Boolean = True
 
         SamAcctName = Session("ForUserID")
 
-        Dim sAcctNameString As String = SamAcctName
-
         'Split the string, passing in 1 if just domain and username, and 2 if we do not want to split
         'the  last domain component name
-        Dim sArray As String() = sAcctNameString.Split("\")
+        Dim sArray As String() = SamAcctName.Split("\")
 
         'The value we are looking for will be the second element of the array
         SamAcctName = sArray(1)
@@ -1270,7 +1241,7 @@ Public Class admin_passwordresetportal_users_edit
                 'of the Search Result.  This allows us to start at the DirectoryEntry and  
                 'from there query the Password Last Set property  
                 If SearchResult Is Nothing Then
-                    SuccIfCreated = False
+                    Succeeded = False
                     RadAjaxManager1.Alert("Could not find user in Active Ditrctory - please investigate.")
                 Else
                     Dim UserEntry As DirectoryEntry = SearchResult.GetDirectoryEntry
@@ -1309,7 +1280,7 @@ Public Class admin_passwordresetportal_users_edit
                     ' The directory accepts only 0 as a written lockoutTime, and writing 0 clears
                     ' the lockout. This write, and the pwdLastSet write below, are committed only
                     ' when the password change above succeeded (or none was asked for).
-                    If UnlockAccountCheckbox.Checked AndAlso ChangeResult.ToString.ToLower.Contains("success") Then
+                    If UnlockAccountCheckbox.Checked AndAlso ChangeResult.ToLower.Contains("success") Then
                         UserEntry.Properties("LockOutTime").Value = 0
                         UserEntry.CommitChanges()
                     End If
@@ -1318,7 +1289,7 @@ Public Class admin_passwordresetportal_users_edit
                     ' past date cannot be written here. This code runs only when ResetUserPassword
                     ' is called, which means a reset or an unlock was requested. With the checkbox
                     ' alone, SaveButton_Click never gets here.
-                    If ChangePasswordFirstLoginCheckbox.Checked AndAlso ChangeResult.ToString.ToLower.Contains("success") Then
+                    If ChangePasswordFirstLoginCheckbox.Checked AndAlso ChangeResult.ToLower.Contains("success") Then
                         UserEntry.InvokeSet("pwdLastSet", New Object() {0})
                         UserEntry.CommitChanges()
                     End If
@@ -1326,12 +1297,12 @@ Public Class admin_passwordresetportal_users_edit
 
                     ' Audit records and the CloseAndRebind script are issued only on success. An
                     ' unlock-only save is audited only through this same success path.
-                    If Not ChangeResult.ToString.ToLower.Contains("success") Then
-                        SuccIfCreated = False
-                        If ChangeResult.ToString.ToLower.Contains("unwillingtoperform") Then
+                    If Not ChangeResult.ToLower.Contains("success") Then
+                        Succeeded = False
+                        If ChangeResult.ToLower.Contains("unwillingtoperform") Then
                             RadAjaxManager1.Alert("Password could not be reset - The value provided for the new password does not meet the length, complexity, or history requirements of the domain.")
                         Else
-                            Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ChangeResult.ToString, "Error")
+                            Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ChangeResult, "Error")
                         End If
                     Else
                         ' The reason text comes from OtherReason when the "Other" item (value "0")
@@ -1357,7 +1328,7 @@ Public Class admin_passwordresetportal_users_edit
                         End If
 
                         Dim script As String = "CloseAndRebind();"
-                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "javascriptFunction", script.ToString, True)
+                        ScriptManager.RegisterStartupScript(Me, Me.GetType(), "javascriptFunction", script, True)
                     End If
 
                     UserEntry.Close()
@@ -1369,15 +1340,15 @@ Public Class admin_passwordresetportal_users_edit
                 AdSearcher = Nothing
             End Using
         Catch ex As Exception
-            SuccIfCreated = False
+            Succeeded = False
             'If the operation failed, an error message is displayed and the entry  
             'is not returned.  
-            System.Web.HttpContext.Current.Session("ErrorCode") = ex.Message.ToString
+            System.Web.HttpContext.Current.Session("ErrorCode") = ex.Message
             System.Web.HttpContext.Current.Session("stacktrace") = ex.StackTrace.ToString
-            Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message.ToString & ", StackTrace = " & ex.StackTrace.ToString, "Error")
+            Passwordstate.Common.AddDebugInfoData("General Error", "Error Code = " & ex.Message & ", StackTrace = " & ex.StackTrace.ToString, "Error")
         End Try
 
-        Return SuccIfCreated
+        Return Succeeded
     End Function
 
     ''' <summary>
@@ -1386,7 +1357,6 @@ Public Class admin_passwordresetportal_users_edit
     ''' returned inside the string.
     ''' </summary>
     Public Function PasswordChanger(ByVal ldapCon As LdapConnection, ByVal distinguishedName As String, ByVal pwdSet As String, ByVal enforceHistory As Boolean) As String
-        Dim enforce As Boolean = False
         Dim attrName As String = "unicodePwd"
         Dim mods() As DirectoryAttributeModification = Nothing
         Dim modReq As ModifyRequest = Nothing
@@ -1407,28 +1377,23 @@ Public Class admin_passwordresetportal_users_edit
             ' This control is attached only when enforceHistory is True. Its value is a BER
             ' sequence holding the integer 1. The third argument marks it as not critical, so a
             ' server that does not recognise the OID ignores it and still performs the modify.
-            Dim control2 As New DirectoryControl("1.2.840.113556.1.4.2239", BerConverter.Encode("{i}", New Object() {1}), False, True)
-            modReq.Controls.Add(control2)
+            Dim policyHints As New DirectoryControl("1.2.840.113556.1.4.2239", BerConverter.Encode("{i}", New Object() {1}), False, True)
+            modReq.Controls.Add(policyHints)
         End If
-
-        ' enforce is always True by this point, so the request below is always sent.
-        enforce = True
 
         Dim rv As String = ""
 
-        If enforce Then
-            Dim response As DirectoryResponse = Nothing
-            Try
-                ' If SendRequest throws, response stays Nothing, so TranslateEx takes its
-                ' exception branch.
-                response = ldapCon.SendRequest(modReq)
-                rv = TranslateEx(response, Nothing, distinguishedName)
-            Catch expEx As DirectoryOperationException
-                rv = TranslateEx(response, expEx, distinguishedName)
-            Catch ex As Exception
-                rv = TranslateEx(response, ex, distinguishedName)
-            End Try
-        End If
+        Dim response As DirectoryResponse = Nothing
+        Try
+            ' If SendRequest throws, response stays Nothing, so TranslateEx takes its
+            ' exception branch.
+            response = ldapCon.SendRequest(modReq)
+            rv = TranslateEx(response, Nothing, distinguishedName)
+        Catch expEx As DirectoryOperationException
+            rv = TranslateEx(response, expEx, distinguishedName)
+        Catch ex As Exception
+            rv = TranslateEx(response, ex, distinguishedName)
+        End Try
 
         Return rv
     End Function
@@ -1445,11 +1410,11 @@ Public Class admin_passwordresetportal_users_edit
         ' Success is reported only when a response exists and its ResultCode is Success. The
         ' returned text then begins "Update pwd result: Success". ResetUserPassword searches for
         ' "success" in it, case-insensitively, so keep that wording.
-        Dim success As Boolean = If((dr IsNot Nothing), dr.ResultCode = ResultCode.Success = True, False)
+        Dim success As Boolean = dr IsNot Nothing AndAlso dr.ResultCode = ResultCode.Success
 
         If success Then
             rv = String.Format("Update pwd result: {0} " & vbLf & vbTab & "for {1}" & vbLf, dr.ResultCode.ToString(), dn)
-        ElseIf (Not success) AndAlso ex IsNot Nothing Then
+        ElseIf ex IsNot Nothing Then
             If TypeOf ex Is DirectoryOperationException Then
                 Dim dex As DirectoryOperationException = DirectCast(ex, DirectoryOperationException)
                 ' On failure the ResultCode name is written into the text, for example
