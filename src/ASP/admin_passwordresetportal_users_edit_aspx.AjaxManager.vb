@@ -8,42 +8,34 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control48() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "GenerateMobilePinButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control49() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "MobileAccessPin"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control50() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "EmailMobilePinButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control51() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ClearMobilePinButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -60,62 +52,50 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control46() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "ClearMobilePinButton"
         __BuildControl__control47(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control54() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ShowOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control55() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ClearOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control56() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "GenerateOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control57() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPSecretKey"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control58() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPBarcode"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -134,62 +114,50 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control52() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "ShowOTPSecretButton"
         __BuildControl__control53(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control61() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ShowOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control62() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ClearOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control63() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "GenerateOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control64() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPSecretKey"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control65() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPBarcode"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -208,62 +176,50 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control59() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "GenerateOTPSecretButton"
         __BuildControl__control60(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control68() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ShowOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control69() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "ClearOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control70() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "GenerateOTPSecretButton"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control71() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPSecretKey"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control72() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPBarcode"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -282,62 +238,50 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control66() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "ClearOTPSecretButton"
         __BuildControl__control67(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control75() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "OTPType"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control76() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "TOTPTimeStep"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control77() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "TOTPClockDrift"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control78() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "HOTPUserCounter"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control79() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "HOTPOTPDigits"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -356,52 +300,42 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control73() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "OTPType"
         __BuildControl__control74(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control82() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "QueryEventLogsButton2"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control83() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "loadingImage1"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control84() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "EventLogLabel"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control85() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "Radgrid2"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -418,52 +352,42 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control80() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "QueryEventLogsButton2"
         __BuildControl__control81(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control88() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "QueryEventLogsButton2"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control89() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "loadingImage1"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control90() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "EventLogLabel"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control91() As Telerik.Web.UI.AjaxUpdatedControl
-        Dim result As Telerik.Web.UI.AjaxUpdatedControl
         Dim updatedControl As Telerik.Web.UI.AjaxUpdatedControl = New Telerik.Web.UI.AjaxUpdatedControl()
         updatedControl.ControlID = "Radgrid2"
         updatedControl.UpdatePanelRenderMode = System.Web.UI.UpdatePanelRenderMode.Inline
-        result = updatedControl
-        Return result
+        Return updatedControl
     End Function
 
     <DebuggerNonUserCode()>
@@ -480,12 +404,10 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control86() As Telerik.Web.UI.AjaxSetting
-        Dim result As Telerik.Web.UI.AjaxSetting
         Dim setting As Telerik.Web.UI.AjaxSetting = New Telerik.Web.UI.AjaxSetting()
         setting.AjaxControlID = "QueryEventLogsButton"
         __BuildControl__control87(setting.UpdatedControls)
-        result = setting
-        Return result
+        Return setting
     End Function
 
     <DebuggerNonUserCode()>
@@ -521,7 +443,6 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlRadAjaxManager1() As Telerik.Web.UI.RadAjaxManager
-        Dim result As Telerik.Web.UI.RadAjaxManager
         Dim manager As Telerik.Web.UI.RadAjaxManager = New Telerik.Web.UI.RadAjaxManager()
         RadAjaxManager1 = manager
         manager.ApplyStyleSheetSkin(Me)
@@ -536,13 +457,11 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 8436
         traceData(4) = False
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = manager
-        Return result
+        Return manager
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control92() As System.Web.UI.LiteralControl
-        Dim result As System.Web.UI.LiteralControl
         Dim literal As System.Web.UI.LiteralControl = New System.Web.UI.LiteralControl(vbCrLf & vbCrLf & "    <div id=""outerPageContainer"" class=""outerPageContainer"">" & vbCrLf & "        ")
         Dim inspectedPage As admin_passwordresetportal_users_edit_aspx = Me
         Dim traceData As Object() = New Object(4) {}
@@ -552,13 +471,11 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 74
         traceData(4) = True
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = literal
-        Return result
+        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control93() As System.Web.UI.LiteralControl
-        Dim result As System.Web.UI.LiteralControl
         Dim literal As System.Web.UI.LiteralControl = New System.Web.UI.LiteralControl(vbCrLf & "        <div id=""innerPageContainer"" class=""innerPageContainer"" style=""overflow: visible;"">" & vbCrLf & "            <div id=""paddingContainer"" class=""paddingContainer"">" & vbCrLf & "         <div class=""title"">")
         Dim inspectedPage As admin_passwordresetportal_users_edit_aspx = Me
         Dim traceData As Object() = New Object(4) {}
@@ -568,13 +485,11 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 189
         traceData(4) = True
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = literal
-        Return result
+        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlImage2() As System.Web.UI.WebControls.Image
-        Dim result As System.Web.UI.WebControls.Image
         Dim image As System.Web.UI.WebControls.Image = New System.Web.UI.WebControls.Image()
         Image2 = image
         image.ApplyStyleSheetSkin(Me)
@@ -589,13 +504,11 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 109
         traceData(4) = False
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = image
-        Return result
+        Return image
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control94() As System.Web.UI.LiteralControl
-        Dim result As System.Web.UI.LiteralControl
         Dim literal As System.Web.UI.LiteralControl = New System.Web.UI.LiteralControl("&nbsp;Edit User Details</div> " & vbCrLf & "    <div class=""line"" style=""width: 170px;""></div>  " & vbCrLf & "        <table>" & vbCrLf & "             <tr>" & vbCrLf & "                <td>To modify the user's details, please make appropriate changes in each of the tabs below and click on the 'Save' button." & vbCrLf & "                    <br />" & vbCrLf & "                </td>" & vbCrLf & "            </tr>" & vbCrLf & "            <tr>" & vbCrLf & "                <td>" & vbCrLf & vbCrLf & "                ")
         Dim inspectedPage As admin_passwordresetportal_users_edit_aspx = Me
         Dim traceData As Object() = New Object(4) {}
@@ -605,13 +518,11 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 391
         traceData(4) = True
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = literal
-        Return result
+        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control95() As System.Web.UI.LiteralControl
-        Dim result As System.Web.UI.LiteralControl
         Dim literal As System.Web.UI.LiteralControl = New System.Web.UI.LiteralControl(vbCrLf & "                    <h3 class=""passwordList"" style=""padding-bottom: 5px;"">")
         Dim inspectedPage As admin_passwordresetportal_users_edit_aspx = Me
         Dim traceData As Object() = New Object(4) {}
@@ -621,13 +532,11 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 76
         traceData(4) = True
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = literal
-        Return result
+        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlUserLabel() As System.Web.UI.WebControls.Label
-        Dim result As System.Web.UI.WebControls.Label
         Dim label As System.Web.UI.WebControls.Label = New System.Web.UI.WebControls.Label()
         UserLabel = label
         label.ApplyStyleSheetSkin(Me)
@@ -641,8 +550,7 @@ Partial Public Class admin_passwordresetportal_users_edit_aspx
         traceData(3) = 61
         traceData(4) = False
         inspectedPage.__PageInspector_SetTraceData(traceData)
-        result = label
-        Return result
+        Return label
     End Function
 End Class
 End Namespace
